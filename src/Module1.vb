@@ -25,8 +25,8 @@ Module Module1
 		' The result stays 2 unless a "Full" child key with Install = "1" is found under a "v" key
 		' that has no Version value of its own.
 		GetDotNetVersion = 2
-		' An empty machine name opens the local machine's hive.
-		Dim regKey As Microsoft.Win32.RegistryKey = RegistryKey.OpenRemoteBaseKey(RegistryHive.LocalMachine, "").OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\")
+		' The local machine's hive, opened directly.
+		Dim regKey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\")
 		Dim subKeyName As String, subkeyInstall As String, subKeyVersion As String, servicePack As String, subkeyRelease As String
 		Dim subKey As RegistryKey, versionKey As RegistryKey, subkeyName2 As String
 		Try
@@ -62,7 +62,9 @@ Module Module1
 								If subkeyInstall = "1" Then
 									Console.WriteLine("  " & subkeyName2 & "  " & subKeyVersion)
 
-									If subkeyName2 = "Full" Then
+									' Registry key names ignore case; Mono's file registry lists them in
+									' lower case.
+									If UCase(subkeyName2) = "FULL" Then
 
 										' An unlisted Release value falls back to 4. For example,
 										' Release "381029" gives 4.6.
