@@ -63,7 +63,7 @@ Public Class FileCopy
         Next
 
         If LastInstallPathFile <> "" Then
-            My.Computer.FileSystem.CreateDirectory(Strings.Left(LastInstallPathFile, InStrRev(LastInstallPathFile, "\")))
+            My.Computer.FileSystem.CreateDirectory(IO.Path.GetDirectoryName(LastInstallPathFile))
             My.Computer.FileSystem.WriteAllText(LastInstallPathFile, ToPath, False)
         End If
 
