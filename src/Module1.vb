@@ -66,8 +66,9 @@ Module Module1
 									' lower case.
 									If UCase(subkeyName2) = "FULL" Then
 
-										' An unlisted Release value falls back to 4. For example,
-										' Release "381029" gives 4.6.
+										' An unlisted Release value is placed by the first release of
+										' 4.8, 4.7 or 4.6 that it reaches, and below those falls back
+										' to 4. For example, Release "381029" gives 4.6.
 										Select Case subkeyRelease
 											Case "378389" ' 4.5
 												GetDotNetVersion = 4.5
@@ -80,7 +81,15 @@ Module Module1
 											Case "381029" '4.6
 												GetDotNetVersion = 4.6
 											Case Else
-												GetDotNetVersion = 4
+												If Val(subkeyRelease) >= 528040 Then
+													GetDotNetVersion = 4.8
+												ElseIf Val(subkeyRelease) >= 460798 Then
+													GetDotNetVersion = 4.7
+												ElseIf Val(subkeyRelease) >= 393295 Then
+													GetDotNetVersion = 4.6
+												Else
+													GetDotNetVersion = 4
+												End If
 										End Select
 
 										Try
@@ -96,8 +105,10 @@ Module Module1
 
 								End If
 							End If
+							versionKey.Close()
 						Next
 					End If
+					subKey.Close()
 				End If
 			Next
 		Finally

@@ -44,7 +44,7 @@ Public Class EulaTests
             Assert.Equal({"a.ini", "b.ini"}, {DoNotOverwrite(1), DoNotOverwrite(2)})
             Assert.Equal(4.5, MinimumDotNetVersion)
             Assert.Equal("http://example.invalid/ndp", DotNetDownloadLink)
-            Assert.Equal(4.0, CurrentDotNetVersion)
+            Assert.Equal(4.8, CurrentDotNetVersion)
         End Using
     End Sub
 
@@ -71,7 +71,7 @@ Public Class EulaTests
 
     <Fact>
     Public Sub GetDotNetVersionReadsTheRegistryTable()
-        Assert.Equal(4.0, GetDotNetVersion())
+        Assert.Equal(4.8, GetDotNetVersion())
     End Sub
 
     <Fact>
