@@ -130,7 +130,6 @@ Module Module1
 		' The sign is recorded here because the filter below drops "-".
 		If Left(CNumX, 1) = "-" Then negative = True
 		CNumy = ""
-		If IsNumeric(CNumX) Then CNumX = CNumX
 		' Anything other than digits, commas and points is dropped, so "12 kg" becomes "12".
 		For lc = 1 To Len(CNumX)
 			Select Case Mid(CNumX, lc, 1)
@@ -153,8 +152,6 @@ Module Module1
 			End If
 		Next lc
 
-		If decimalcount > 1 Then
-		End If
 		CNumy = ""
 		' Val reads only a point as the decimal mark, whatever the culture, so "3,25" becomes
 		' "3.25".
